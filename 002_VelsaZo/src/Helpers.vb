@@ -36,6 +36,21 @@ Public Class TreeNodeComparer
 	End Function
 End Class
 
+Public Class ListviewComparer
+	Implements IComparer
+
+	''' <summary>
+	''' Same rule as TreeNodeComparer: same extension by text, else part, assembly, drawing.
+	''' </summary>
+	Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+		Dim ox As NV_ListviewItem = x
+		Dim oy As NV_ListviewItem = y
+
+		Return New TreeNodeComparer().Compare(New NV_TreeNode With {.Extension = ox.Extension, .Text = ox.Text},
+		                                      New NV_TreeNode With {.Extension = oy.Extension, .Text = oy.Text})
+	End Function
+End Class
+
 Public Class TreeNodeComparer_Settings
 	Implements IComparer
 

@@ -82,5 +82,8 @@ Public Class StatusLabel
     milliseconds_5000
     milliseconds_10000
     fixed = milliseconds_10000
+    Normal = milliseconds_3000
+    Progress = fixed
+    [Error] = milliseconds_5000
   End Enum
 End Class
