@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 Namespace Global.NetImaging
 
     ''' <summary>

@@ -1,5 +1,3 @@
-Imports NetSldWorks
-Imports SolidWorks.Interop.sldworks
 
 Public Class NetSldWorksTests
 

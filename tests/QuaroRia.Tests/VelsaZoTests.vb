@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports VelsaZo
 
 Public Class VelsaZoTests
 
