@@ -6,13 +6,10 @@ Namespace SolidWorks.Interop.swconst
     ''' <summary>State of the application's main window.</summary>
     Public Enum swWindowState_e
         swWindowNormal = 0
-        swWindowMinimized = 1
-        swWindowMaximized = 2
     End Enum
 
     ''' <summary>Kind of document passed to OpenDoc6.</summary>
     Public Enum swDocumentTypes_e
-        swDocNONE = 0
         swDocPART = 1
         swDocASSEMBLY = 2
         swDocDRAWING = 3
@@ -22,20 +19,14 @@ Namespace SolidWorks.Interop.swconst
     <Flags>
     Public Enum swOpenDocOptions_e
         swOpenDocOptions_Silent = 1
-        swOpenDocOptions_ReadOnly = 2
-        swOpenDocOptions_ViewOnly = 4
-        swOpenDocOptions_RapidDraft = 8
         swOpenDocOptions_LoadModel = 16
-        swOpenDocOptions_AutoMissingConfig = 32
         swOpenDocOptions_OverrideDefaultLoadLightweight = 64
         swOpenDocOptions_LoadLightweight = 128
-        swOpenDocOptions_DontLoadHiddenComponents = 256
         swOpenDocOptions_LDR_EditAssembly = 2048
     End Enum
 
     ''' <summary>Errors returned by OpenDoc6 (0 is no error).</summary>
     Public Enum swFileLoadError_e
-        swGenericError = 1
         swFileNotFoundError = 2
     End Enum
 
