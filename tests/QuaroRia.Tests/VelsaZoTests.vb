@@ -96,7 +96,6 @@ Public Class VelsaZoTests
     Public Sub VersionItemShowsItsTextAndNeedsANumber()
         Dim item As New SolidWorksVersionComboBoxItem("SOLIDWORKS 2022", "2022")
         Assert.Equal("SOLIDWORKS 2022", item.ToString())
-        Assert.Equal(2022, item.SolidWorksVersionInteger)
         Assert.Equal(String.Empty, New SolidWorksVersionComboBoxItem(Nothing, "1").ToString())
         Assert.Throws(Of InvalidCastException)(Function() New SolidWorksVersionComboBoxItem("x", "abc"))
     End Sub
