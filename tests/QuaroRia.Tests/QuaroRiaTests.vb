@@ -269,6 +269,28 @@ Public Class QuaroRiaTests
     End Sub
 
     <Fact>
+    Public Sub ReplaceDirectoryMovesTheEntriesUnderTheMissingFolder()
+        Dim root = NewFolder()
+        Dim moved = root & "\moved"
+        IO.Directory.CreateDirectory(IO.Path.Combine(root, "moved"))
+        WriteDoc(moved, "Loose.SLDPRT", <SwDoc/>)
+        Dim nv = ShowViewer(<PAGE N="Start page" V="-1">
+                                <D P=<%= root & "\old" %>/><D P=<%= root & "\old\sub" %>/><D P=<%= root & "\older" %>/>
+                                <I P=<%= root & "\old\Loose.SLDPRT" %>/>
+                            </PAGE>)
+        Assert.False(Panel(nv, "Loose.SLDPRT").FileFound)
+
+        nv.ViewerPanelLastClicked = Panel(nv, "Loose.SLDPRT")
+        Answer(GetType(frmDirNotFound), "Abort_Button")
+        AnswerFolderBrowser(moved)
+        nv.cmdReplaceDirectory_Click(nv.cmdReplaceDirectory, EventArgs.Empty)
+
+        Assert.Equal({moved, moved & "\sub", root & "\older", moved & "\Loose.SLDPRT"}.Select(Function(p) p.Replace("\", "/")),
+                     StartPage(nv).Elements.Select(Function(x) x.@P.Replace("\", "/")))
+        Assert.True(Panel(nv, "Loose.SLDPRT").FileFound)
+    End Sub
+
+    <Fact>
     Public Sub EachDialogOpensAndItsButtonsGiveTheirResult()
         Dim cases As New List(Of Tuple(Of Func(Of Form), String, DialogResult)) From {
             Tuple.Create(Of Func(Of Form), String, DialogResult)(Function() New frmAllowOverWriteFiles, "OK_Button", DialogResult.OK),

@@ -56,6 +56,20 @@ Public Module Viewer
         timer.Start()
     End Sub
 
+    ''' <summary>Chooses a folder in the next folder browser (Mono's: a form holding its dialog as owner).</summary>
+    Friend Sub AnswerFolderBrowser(selectedPath As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
+                                   If f Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   Dim fbd As FolderBrowserDialog = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                   fbd.SelectedPath = selectedPath
+                                   f.Controls.Cast(Of Control).OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                               End Sub
+        timer.Start()
+    End Sub
+
     Friend Sub WaitFor(condition As Func(Of Boolean))
         Dim sw = Stopwatch.StartNew()
         While Not condition() AndAlso sw.ElapsedMilliseconds < 10000
