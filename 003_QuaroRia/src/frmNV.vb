@@ -55,12 +55,11 @@ Public Class frmNV
     Private FullScreenPanelSize As Size
     Private ClearingSearch As Boolean = False
     ''' <summary>
-    ''' WPF is not everywhere (Mono has none), so the batch trees and their host are typed Object
+    ''' WPF is not everywhere (Mono has none), so the batch trees are typed Object
     ''' and only the Batch* helpers below touch their types.
     ''' </summary>
     Private trvBatchModel As Object
     Private trvBatchFlat As Object
-    Private ehBatchModel As Object
 
     Private Sub frmNV_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
@@ -676,7 +675,6 @@ Public Class frmNV
         Dim ehModel As New System.Windows.Forms.Integration.ElementHost With {.Dock = DockStyle.Fill, .Child = trvModel}
         TabPageBatchList.Controls.Add(ehModel)
         trvBatchFlat = New System.Windows.Controls.TreeView
-        ehBatchModel = ehModel
         trvBatchModel = trvModel
     End Sub
 

@@ -44,30 +44,32 @@ Public Module Viewer
         vp.imgMain_MouseUp(vp.imgMain, Mouse(button))
     End Sub
 
-    ''' <summary>Presses the named button of the next shown dialog of that type.</summary>
-    Friend Sub Answer(dialogType As Type, buttonName As String)
+    ''' <summary>Acts once on the next shown form that matches, e.g. a modal dialog.</summary>
+    Private Sub WhenShown(match As Func(Of Form, Boolean), act As Action(Of Form))
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) dialogType.IsInstanceOfType(x) AndAlso x.Visible)
+                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso match(x))
                                    If f Is Nothing Then Exit Sub
                                    timer.Stop()
-                                   DirectCast(f.Controls.Find(buttonName, True).Single(), Button).PerformClick()
+                                   act(f)
                                End Sub
         timer.Start()
     End Sub
 
+    ''' <summary>Presses the named button of the next shown dialog of that type.</summary>
+    Friend Sub Answer(dialogType As Type, buttonName As String)
+        WhenShown(Function(f) dialogType.IsInstanceOfType(f),
+                  Sub(f) DirectCast(f.Controls.Find(buttonName, True).Single(), Button).PerformClick())
+    End Sub
+
     ''' <summary>Chooses a folder in the next folder browser (Mono's: a form holding its dialog as owner).</summary>
     Friend Sub AnswerFolderBrowser(selectedPath As String)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
-                                   If f Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   Dim fbd As FolderBrowserDialog = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                                   fbd.SelectedPath = selectedPath
-                                   f.Controls.Cast(Of Control).OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
-                               End Sub
-        timer.Start()
+        WhenShown(Function(f) f.GetType().Name = "DialogForm",
+                  Sub(f)
+                      Dim fbd As FolderBrowserDialog = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                      fbd.SelectedPath = selectedPath
+                      f.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                  End Sub)
     End Sub
 
     Friend Sub WaitFor(condition As Func(Of Boolean))
