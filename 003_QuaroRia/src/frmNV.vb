@@ -190,6 +190,17 @@ Public Class frmNV
     Public Sub UpdateViewer(htStackItem As Hashtable, ScrollToTop As Boolean, lstCheckedPath As List(Of String))
         Try
             If htActiveStackItem IsNot Nothing Then htActiveStackItem("ScrollPosition") = -flpMain.AutoScrollPosition.Y
+            If htStackItem("Type") = StackType_e.HierarchyNew Then
+                ' A page opened from an earlier page replaces the pages opened after that one, so
+                ' that the IDs stay the stack positions that Back counts down.
+                SearchStack.Pop()
+                Do While SearchStack.Peek IsNot htActiveStackItem
+                    SearchStack.Pop()
+                Loop
+                htStackItem("ID") = SearchStack.Count
+                htStackItem("Type") = StackType_e.Hierarchy
+                SearchStack.Push(htStackItem)
+            End If
             htActiveStackItem = htStackItem
             HomePageActive = (htStackItem("Type") = StackType_e.HomePage)
             IsFullScreen = False
@@ -826,7 +837,9 @@ Public Class frmNV
             If ViewerPanelLastClicked Is Nothing Then Exit Sub
             If xSettings Is Nothing Then ReadSettings()
             Dim strOldDirectory As String = NormalizePath(ViewerPanelLastClicked.DirectoryName)
-            If New frmDirNotFound().ShowDialog() <> DialogResult.Abort Then Exit Sub
+            Dim dlgDirNotFound As New frmDirNotFound
+            dlgDirNotFound.lblDirectoryNotFound.Text = ViewerPanelLastClicked.DirectoryName
+            If dlgDirNotFound.ShowDialog() <> DialogResult.Abort Then Exit Sub
             Dim strNewDirectory As String
             Using fbd As New FolderBrowserDialog
                 If fbd.ShowDialog() <> DialogResult.OK Then Exit Sub

@@ -60,10 +60,12 @@ Public Class QuaroRiaTests
         Assert.True(frmNV.HomePageActive)
         Assert.Equal(4, Panels(nv).Count)
 
-        ' A page opened from an item below the top of the stack is a new hierarchy.
+        ' A page opened from an earlier page replaces the pages opened after that one.
         Click(Panel(nv, "Bracket.SLDDRW"), MouseButtons.Left)
-        Assert.Equal(frmNV.StackType_e.HierarchyNew, frmNV.htActiveStackItem("Type"))
         Assert.Equal({"Bracket.SLDASM"}, Names(Panels(nv)))
+        Assert.Equal(2, frmNV.SearchStack.Count)
+        nv.btnBack_Click(nv.btnBack, EventArgs.Empty)
+        Assert.True(frmNV.HomePageActive)
     End Sub
 
     Private Shared Function Offered(nv As frmNV) As String()
@@ -285,6 +287,7 @@ Public Class QuaroRiaTests
         AnswerFolderBrowser(moved)
         nv.cmdReplaceDirectory_Click(nv.cmdReplaceDirectory, EventArgs.Empty)
 
+        Assert.Equal((root & "\old").Replace("\", "/"), DirectCast(LastAnswered, frmDirNotFound).lblDirectoryNotFound.Text.Replace("\", "/"))
         Assert.Equal({moved, moved & "\sub", root & "\older", moved & "\Loose.SLDPRT"}.Select(Function(p) p.Replace("\", "/")),
                      StartPage(nv).Elements.Select(Function(x) x.@P.Replace("\", "/")))
         Assert.True(Panel(nv, "Loose.SLDPRT").FileFound)

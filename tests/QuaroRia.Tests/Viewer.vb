@@ -56,10 +56,15 @@ Public Module Viewer
         timer.Start()
     End Sub
 
+    Friend LastAnswered As Form
+
     ''' <summary>Presses the named button of the next shown dialog of that type.</summary>
     Friend Sub Answer(dialogType As Type, buttonName As String)
         WhenShown(Function(f) dialogType.IsInstanceOfType(f),
-                  Sub(f) DirectCast(f.Controls.Find(buttonName, True).Single(), Button).PerformClick())
+                  Sub(f)
+                      LastAnswered = f
+                      DirectCast(f.Controls.Find(buttonName, True).Single(), Button).PerformClick()
+                  End Sub)
     End Sub
 
     ''' <summary>Chooses a folder in the next folder browser (Mono's: a form holding its dialog as owner).</summary>
