@@ -395,6 +395,20 @@ Public Class frmNV
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Files not yet on the start page become its I entries.
+    ''' </summary>
+    Private Sub AddItemsToHomePage(lstPath As IEnumerable(Of String))
+        Dim blnAdded As Boolean = False
+        For Each strPath In lstPath
+            If Not xSettings.<I>.Any(Function(x) IsSamePath(x.@P, strPath)) Then
+                xSettings.Add(<I P=<%= strPath %>/>)
+                blnAdded = True
+            End If
+        Next
+        If blnAdded Then SaveSettings()
+    End Sub
+
     Friend Sub flpMain_DragEnter(sender As Object, e As DragEventArgs) Handles flpMain.DragEnter
         Try
             If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -416,14 +430,7 @@ Public Class frmNV
             If strDropped Is Nothing Then Exit Sub
             Dim allowAddDirectory As Boolean = False
             AddDirectoryToHomePage(strDropped.Where(Function(s) Directory.Exists(s)).ToList, allowAddDirectory)
-            Dim blnFileAdded As Boolean = False
-            For Each strFile In strDropped.Where(Function(s) File.Exists(s))
-                If Not xSettings.<I>.Any(Function(x) IsSamePath(x.@P, strFile)) Then
-                    xSettings.Add(<I P=<%= strFile %>/>)
-                    blnFileAdded = True
-                End If
-            Next
-            If blnFileAdded Then SaveSettings()
+            AddItemsToHomePage(strDropped.Where(Function(s) File.Exists(s)))
             LoadActivePage(True, Nothing, False)
         Catch ex As Exception
             ErrorHandling(dtError, MethodInfo.GetCurrentMethod.Name, ex, String.Empty, "ID01")
@@ -792,14 +799,7 @@ Public Class frmNV
     Friend Sub cmdAddItemToHomePage_Click(sender As Object, e As EventArgs) Handles cmdAddItemToHomePage.Click
         Try
             If xSettings Is Nothing Then ReadSettings()
-            Dim blnAdded As Boolean = False
-            For Each strPath In GetCommandPaths()
-                If Not xSettings.<I>.Any(Function(x) IsSamePath(x.@P, strPath)) Then
-                    xSettings.Add(<I P=<%= strPath %>/>)
-                    blnAdded = True
-                End If
-            Next
-            If blnAdded Then SaveSettings()
+            AddItemsToHomePage(GetCommandPaths())
             LoadActivePage(False, Nothing, False)
             ReCreateViewerPanelOnCurrentPage()
         Catch ex As Exception
