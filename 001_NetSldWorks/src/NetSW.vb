@@ -373,9 +373,9 @@ Public Class NetSW
                                         Dim xItem_REF As XElement = Nothing
 
                                         If xItem.<RS>.<R>.Where(Function(f) UCase(f.@L & "\" & f.@F & f.@E) = UCase(strRefDoc)).Any = False Then
-                                            ' A new row starts with empty L, F and E, which are
-                                            ' filled once the file is located below.
-                                            xItem_REF = <R L=<%= String.Empty %> F=<%= String.Empty %> E=<%= String.Empty %> RF=<%= 1 %>></R>
+                                            ' A new row starts with the stored L, F and E, which
+                                            ' are rewritten once the file is located below.
+                                            xItem_REF = <R L=<%= IO.Path.GetDirectoryName(strRefDoc) %> F=<%= IO.Path.GetFileNameWithoutExtension(strRefDoc) %> E=<%= IO.Path.GetExtension(strRefDoc) %> RF=<%= 1 %>></R>
 
                                             xItem.<RS>.FirstOrDefault.Add(xItem_REF)
                                         Else
@@ -544,7 +544,7 @@ Public Class NetSW
                                 '*** 2. Try to Get Preview From SW Document Manager Utility (Based on Assembly/Part Document Configuration Preview 1.1)
                                 If ConfigName <> String.Empty Then
                                     swDocMgr_Doc_ConfigMgr_Config = swDocMgr_Doc_ConfigMgr.GetConfigurationByName(ConfigName)
-                                    objSwPreview_Comp = swDocMgr_Doc_ConfigMgr_Config.GetPreviewPNGBitmap(swPreviewError)
+                                    objSwPreview_Comp = swDocMgr_Doc_ConfigMgr_Config?.GetPreviewPNGBitmap(swPreviewError)
 
                                     'Convert to Image
                                     If objSwPreview_Comp Is Nothing = False Then swPreviewImage = PictureDispConverter.Convert(objSwPreview_Comp)
@@ -617,12 +617,12 @@ Public Class NetSW
 
                         End Select
 
-                        swDocMgr_Doc.CloseDoc()
-
                     End If
 
                 Catch ex As Exception
 
+                Finally
+                    If swDocMgr_Doc Is Nothing = False Then swDocMgr_Doc.CloseDoc()
                 End Try
 
                 'Read PreviewImage 
@@ -861,10 +861,10 @@ Public Class NetSW
 
                             End If
 
-                            ' Root or child is decided by membership in the batch list, not by
-                            ' depth. A batch file reached as a reference of another batch file is
-                            ' added again at the top level instead of under its parent.
-                            If lstPath.Contains(Path, StringComparer.OrdinalIgnoreCase) = True Then
+                            ' Only a batch row's own call, which has no parent, adds a top-level
+                            ' node. A batch file reached as a reference of another batch file is
+                            ' added under its parent.
+                            If TNParent Is Nothing Then
                                 'Base/Root Path Add on Tree Main View
                                 trw3D.Items.Add(tn)
                             Else
@@ -915,13 +915,13 @@ Public Class NetSW
 
                                 Case ".SLDDRW"
                                     Try
-                                        ' R rows under a drawing carry no Q or CN, so its children
-                                        ' get Qty 0 and a Nothing configuration name. The name
-                                        ' then falls back to the first configuration, and the zero
-                                        ' carries into every rolled-up quantity below.
+                                        ' R rows under a drawing carry no Q or CN, so each model
+                                        ' of the drawing counts once and gets a Nothing
+                                        ' configuration name, which falls back to the first
+                                        ' configuration.
                                         For Each xi_REF As XElement In x_Item...<RS>.<R>
                                             RecursiveAddItemsToBatchTree(xi_REF.@L & "\" & xi_REF.@F & xi_REF.@E,
-                                                                         lstPath, tn, xi_REF.@Q, xi_REF.@CN,
+                                                                         lstPath, tn, 1, xi_REF.@CN,
                                                                          xItems_PRT_ASM_DRW, AddReferences, trw3D)
 
                                         Next

@@ -64,8 +64,8 @@ Public Class SwConnection
         Optional ByRef Result As Result_SldWorksObject_e = CType(0, Result_SldWorksObject_e), _
         Optional ByRef Errors As Exception = Nothing) As SldWorks
         Try
-            ' Result is written only in the Catch. A Nothing return without an exception leaves
-            ' Result as the caller passed it.
+            ' Result is Succes when an instance is returned, RequestedVersionNotFound when none
+            ' matches, and ErrorOccured in the Catch.
             Dim swApp As SldWorks = Nothing
             'if any SolidWorks is opened (perhaps hidden) the code continues
             'first we need to find the right SolidWorks instance (by parameter value), 
@@ -160,6 +160,7 @@ Public Class SwConnection
                 If swApp Is Nothing = False Then swApp.Visible = True
             End If
             'found instance is returned
+            Result = If(swApp Is Nothing, Result_SldWorksObject_e.RequestedVersionNotFound, Result_SldWorksObject_e.Succes)
             Return swApp
         Catch ex As Exception
             ' This Catch covers the ROT scan. Failures in the list scan are already swallowed by
@@ -201,10 +202,9 @@ Public Class SwConnection
             'a specific version is not requested
             If CreateNewestVersionFound = True Then
                 ' Keys are four-digit year strings, so their ordinal order matches numeric order
-                ' and the last index is the newest version. With no installed version, Count - 1
-                ' is -1, GetByIndex throws, and the result is ErrorOccured instead of
-                ' RequestedVersionNotFound.
-                SwStartPath = TryCast(SWVersions.GetByIndex((SWVersions.Count - 1)), String)
+                ' and the last index is the newest version. With no installed version the path
+                ' stays empty, and the result is RequestedVersionNotFound.
+                If SWVersions.Count > 0 Then SwStartPath = TryCast(SWVersions.GetByIndex((SWVersions.Count - 1)), String)
                 'a specific version is requested
             Else
                 ' Only a four-digit year from 2010 to 2030 can match a key. Any other value, -1
@@ -251,12 +251,11 @@ Public Class SwConnection
                         '- hooking
                         '- unique aprroach: start sw from outside a manager application which could provided the process ID
                         'Get the ProcID of the Process (last found value?) and use String comparing to complete the GUID reference
-                        If InStr(UCase(DicKey), UCase(ps.Id)) Then
+                        If UCase(DicKey).EndsWith("_" & ps.Id) Then
                             'Made it
                             Result = Result_SldWorksObject_e.Succes
-                            ' The match works by finding the PID digits of the started process
-                            ' anywhere in the ROT display name, for example
-                            ' '!SolidWorks_PID_14952'.
+                            ' The match works by finding the PID of the started process at the end
+                            ' of the ROT display name, for example '!SolidWorks_PID_14952'.
                             swApp = DicValue
                             ' The frame is set to normal at 1000 x 800 even when started with /B.
                             ' Visibility is decided separately below.
@@ -326,10 +325,10 @@ Public Class SwConnection
                 Dim DicKey As String = CStr(de.Key)
                 Dim DicValue As SldWorks = CType(de.Value, SldWorks)
                 ' Only instances reporting Visible = False are killed, matched to a process by
-                ' their PID digits in the ROT display name.
+                ' the PID at the end of the ROT display name.
                 If DicValue.Visible = False Then
                     For Each ps As Process In lSW
-                        If InStr(UCase(DicKey), UCase(ps.Id.ToString)) Then
+                        If UCase(DicKey).EndsWith("_" & ps.Id.ToString) Then
                             ' An exception from Kill ends the whole scan, so the remaining hidden
                             ' instances stay running and Errors holds the exception.
                             ps.Kill()
@@ -445,8 +444,8 @@ Public Class SwConnection
                     lSWExe.Add(SwVersion, SwExeFile)
                 End If
                 SwSubKey.Close()
-                rkSW.Close()
             End If
+            rkSW.Close()
             i = (i + 1)
         Loop While i <= 20
         Return lSWExe
@@ -489,9 +488,9 @@ Public Class SwConnection
             Dim Build As String = String.Empty
             Dim Branch As String = String.Empty
             swApp.GetBuildNumbers2(Revision, Build, Branch)
-            ' Version is converted to its decimal text and is true when that text occurs anywhere
-            ' in the Revision string.
-            If InStr(UCase(Revision), UCase(Version)) Then
+            ' -1 (latest version) takes any instance. Else the version's decimal text must occur
+            ' in the Revision string as a whole number, so 3 does not match "30.1.0".
+            If Version = -1 OrElse System.Text.RegularExpressions.Regex.IsMatch(Revision, "(?<!\d)" & Version & "(?!\d)") Then
                 Return True
             End If
         Else

@@ -122,10 +122,15 @@ Public Class NetSldWorksTests
         Dim busy30 = Instance("30.1.0", True), empty28 = Instance("28.0.0"), empty30 = Instance("30.0.0")
         Dim list As New List(Of Object) From {busy30, empty28, empty30}
         Dim con As New SwConnection
+        Dim result As SwConnection.Result_SldWorksObject_e
 
-        Assert.Same(busy30, con.GetSldWorksObject1(list, 30, False, False, False))
+        Assert.Same(busy30, con.GetSldWorksObject1(list, 30, False, False, False, result))
+        Assert.Equal(SwConnection.Result_SldWorksObject_e.Succes, result)
         Assert.Same(empty28, con.GetSldWorksObject1(list, 30, False, True, False))
         Assert.Same(busy30, con.GetSldWorksObject1(list, 30, True, False, False))
+        ' -1 is the latest version: any instance; a version matches only as a whole number.
+        Assert.Same(busy30, con.GetSldWorksObject1(list, -1, True, False, False))
+        Assert.Null(con.GetSldWorksObject1(list, 3, True, False, False))
         empty30.Visible = False
         Assert.Same(empty30, con.GetSldWorksObject1(list, 30, True, True, True))
         Assert.True(empty30.Visible)
@@ -152,8 +157,8 @@ Public Class NetSldWorksTests
         Assert.Null(errors)
 
         Assert.Null(con.CreateSldWorksObject1(New List(Of Object), 1, -1, True, False, True, result, errors))
-        Assert.Equal(SwConnection.Result_SldWorksObject_e.ErrorOccured, result)
-        Assert.NotNull(errors)
+        Assert.Equal(SwConnection.Result_SldWorksObject_e.RequestedVersionNotFound, result)
+        Assert.Null(errors)
     End Sub
 
 End Class
