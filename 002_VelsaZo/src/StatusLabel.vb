@@ -81,7 +81,7 @@ Public Class StatusLabel
     milliseconds_3000
     milliseconds_5000
     milliseconds_10000
-    fixed = milliseconds_10000
+    fixed
     Normal = milliseconds_3000
     Progress = fixed
     [Error] = milliseconds_5000

@@ -45,6 +45,9 @@ Public Class VelsaZoTests
         Assert.Equal(3000, StatusTimer(lbl).Interval)
         lbl.SetStatusText("b", StatusLabel.Interval_e.Error)
         Assert.Equal(5000, StatusTimer(lbl).Interval)
+        lbl.SetStatusText("10 s", StatusLabel.Interval_e.milliseconds_10000)
+        Assert.True(StatusTimer(lbl).Enabled)
+        Assert.Equal(10000, StatusTimer(lbl).Interval)
         ' Progress is fixed: the text stays and the running countdown stops.
         lbl.SetStatusText("c", StatusLabel.Interval_e.Progress)
         Assert.False(StatusTimer(lbl).Enabled)
