@@ -23,7 +23,7 @@ Public Class UserControlViewerPanel
     Public Property BorderColor As Color
     ''' <summary>
     ''' MouseIsDown, IsDrag and StopWatchIsDrag together tell a click from a drag. IsDrag is set
-    ''' only for Ctrl and Shift drags and is cleared in MouseUp.
+    ''' only for Ctrl and Shift drags and is cleared in MouseUp, or when a Shift drag's drop ends.
     ''' </summary>
     Private MouseIsDown As Boolean = False
     Private IsDrag As Boolean = False
@@ -104,7 +104,7 @@ Public Class UserControlViewerPanel
                                                 ' to one temp file, and the list holds that file
                                                 ' only once.
                                                 Dim strImageDropFilePath As String = System.IO.Path.GetTempPath + System.IO.Path.GetFileNameWithoutExtension(strViewerPanelPath) + ".png"
-                                                Dim img As Image = imgMain.Image
+                                                Dim img As Image = frmNV.GetCheckedViewerPanel.First(Function(vp) vp.Path = strViewerPanelPath).imgMain.Image
                                                 img.Save(strImageDropFilePath, Imaging.ImageFormat.Png)
                                                 If Not lstTempImagePaths.Contains(strImageDropFilePath, StringComparer.OrdinalIgnoreCase) Then
                                                     lstTempImagePaths.Add(strImageDropFilePath)
@@ -133,6 +133,8 @@ Public Class UserControlViewerPanel
                                             End Try
                                         Next
                                         frmNV.flpMain.AllowDrop = True
+                                        ' The drag took the release, so MouseUp does not clear IsDrag.
+                                        IsDrag = False
                                     Case Else
                                 End Select
                             End If
@@ -365,6 +367,7 @@ Public Class UserControlViewerPanel
                                             Case DialogResult.No
 
                                         End Select
+                                        frmAllowOverWriteFiles.Dispose()
                                     End If
                                     ' A failed copy does not stop the loop. All failures are
                                     ' gathered and shown together in one dialog.
@@ -410,6 +413,7 @@ Public Class UserControlViewerPanel
                                         frmFilesUnableToCopy.lsvFiles.Sort()
                                         frmFilesUnableToCopy.lsvFiles.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
                                         frmFilesUnableToCopy.ShowDialog()
+                                        frmFilesUnableToCopy.Dispose()
                                     End If
                                     ' Under Option Compare Text this extension comparison ignores
                                     ' case. The source path is tested for existence, but the copy
@@ -440,6 +444,7 @@ Public Class UserControlViewerPanel
                                         End If
                                     End If
                                 End If
+                                frmDropSolidWorksFile.Dispose()
                             Else
                                 MsgBox("This command can only be used for dropping part and assembly files into a SolidWorks assembly file", MsgBoxStyle.Information, frmNV.MessageBoxTitle)
                             End If
