@@ -94,17 +94,17 @@ Public Class UserControlViewerPanel
                                     Case (ModifierKeys And Keys.Shift) <> 0
                                         IsDrag = True
                                         frmNV.flpMain.AllowDrop = False
-                                        Dim lstCheckedViewerPanel_Path As New List(Of String)(frmNV.GetCheckedViewerPanel_Path)
+                                        Dim lstCheckedViewerPanel As New List(Of UserControlViewerPanel)(frmNV.GetCheckedViewerPanel)
                                         Dim lstTempImagePaths As New List(Of String)
-                                        If lstCheckedViewerPanel_Path.Any Then
-                                            For Each strViewerPanelPath In lstCheckedViewerPanel_Path
+                                        If lstCheckedViewerPanel.Any Then
+                                            For Each vpChecked In lstCheckedViewerPanel
                                                 ' The temp name comes from the file name alone, e.g.
                                                 ' "Bracket.SLDPRT" gives "<temp>\Bracket.png". Files
                                                 ' with the same base name in different folders map
                                                 ' to one temp file, and the list holds that file
                                                 ' only once.
-                                                Dim strImageDropFilePath As String = System.IO.Path.GetTempPath + System.IO.Path.GetFileNameWithoutExtension(strViewerPanelPath) + ".png"
-                                                Dim img As Image = frmNV.GetCheckedViewerPanel.First(Function(vp) vp.Path = strViewerPanelPath).imgMain.Image
+                                                Dim strImageDropFilePath As String = System.IO.Path.GetTempPath + System.IO.Path.GetFileNameWithoutExtension(vpChecked.Path) + ".png"
+                                                Dim img As Image = vpChecked.imgMain.Image
                                                 img.Save(strImageDropFilePath, Imaging.ImageFormat.Png)
                                                 If Not lstTempImagePaths.Contains(strImageDropFilePath, StringComparer.OrdinalIgnoreCase) Then
                                                     lstTempImagePaths.Add(strImageDropFilePath)
