@@ -41,7 +41,7 @@ Public Class NV_ListviewItem
     FileNameWithoutExtension = LVI.FileNameWithoutExtension
     Extension = LVI.Extension
     DirectoryName = LVI.DirectoryName
-    xEle = CType(LVI.xEle, XElement)
+    xEle = LVI.xEle
     DescriptionProp = LVI.DescriptionProp
     DescriptionFileProp = LVI.DescriptionFileProp
     Qty = LVI.Qty

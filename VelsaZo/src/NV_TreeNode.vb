@@ -57,7 +57,7 @@ Public Class NV_TreeNode
     FileNameWithoutExtension = TN.FileNameWithoutExtension
     Extension = TN.Extension
     DirectoryName = TN.DirectoryName
-    xEle = CType(TN.xEle, XElement)
+    xEle = TN.xEle
     DescriptionProp = TN.DescriptionProp
     DescriptionFileProp = TN.DescriptionFileProp
     Qty = TN.Qty

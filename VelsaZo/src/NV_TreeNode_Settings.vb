@@ -52,7 +52,7 @@ Public Class NV_TreeNode_Settings
     FileNameWithoutExtension = TN.FileNameWithoutExtension
     Extension = TN.Extension
     DirectoryName = TN.DirectoryName
-    xSET = CType(TN.xSET, XElement)
+    xSET = TN.xSET
     Description = TN.Description
   End Sub
 
