@@ -344,10 +344,10 @@ Public Class NetSW
                             Dim swDocMgr_partReferences As Object = Nothing
                             Dim swDocMgr_sheetReferences As Object = Nothing
 
-                            Dim swDocMgr_SearchOobj As SwDMSearchOption = swDocMgr.GetSearchOptionObject()
+                            Dim swDocMgr_SearchObj As SwDMSearchOption = swDocMgr.GetSearchOptionObject()
 
                             '******Array of XREF Document Names
-                            Dim swExtRef As Object = swDocMgr_Doc.GetAllExternalReferences4(swDocMgr_SearchOobj, swDocMgr_drawingReferences, swDocMgr_partReferences, swDocMgr_sheetReferences)
+                            Dim swExtRef As Object = swDocMgr_Doc.GetAllExternalReferences4(swDocMgr_SearchObj, swDocMgr_drawingReferences, swDocMgr_partReferences, swDocMgr_sheetReferences)
 
                             'Remove References to Same Parts to take Unique list of prt/sldasm in 'lstRefDoc' List
                             If swExtRef Is Nothing = False Then
@@ -708,7 +708,7 @@ Public Class NetSW
 
             'Create List of Parts/Assemblies Directories
             Dim lst_PRT_ASM As List(Of String) = xItems_PRT_ASM.Select(Function(xe) xe.@L).Distinct.ToList
-            Dim lst_Path_PRT_ASM As List(Of String) = New List(Of String)(lst_PRT_ASM.Select(Function(s) s))
+            Dim lst_Path_PRT_ASM As List(Of String) = New List(Of String)(lst_PRT_ASM)
 
             'Get All Drawings in Parts/Assemblies Directories
             Dim drw_Path As New List(Of String)
@@ -750,8 +750,7 @@ Public Class NetSW
                 Dim Qty As Integer = dtr("QTY")
                 Dim ConfigName As String = dtr("ConfigName")
 
-                Dim xItems_query = xItems_PRT_ASM_DRW.Where(Function(x) UCase(x.@L & "\" & x.@F & x.@E) = UCase(Path)).
-                                   Select(Function(x) x).FirstOrDefault
+                Dim xItems_query = xItems_PRT_ASM_DRW.Where(Function(x) UCase(x.@L & "\" & x.@F & x.@E) = UCase(Path)).FirstOrDefault
 
                 If xItems_query Is Nothing = False Then
                     Dim ConfigName_PRT_ASM As String = String.Empty
@@ -836,8 +835,7 @@ Public Class NetSW
         Try
             ' Only the first item whose full path matches is turned into a node; Exit For leaves
             ' after it.
-            For Each x_Item As XElement In xItems_PRT_ASM_DRW.Where(Function(f) UCase(f.@L & "\" & f.@F & f.@E) = UCase(Path)).
-                Select(Function(x) x)
+            For Each x_Item As XElement In xItems_PRT_ASM_DRW.Where(Function(f) UCase(f.@L & "\" & f.@F & f.@E) = UCase(Path))
 
                 Try
                     If x_Item Is Nothing = False Then
@@ -1078,7 +1076,6 @@ Public Class NetSW
                     Select Case UCase(TN.Extension)
 
                         Case ".SLDPRT", ".SLDASM"
-                            Dim TN_ClonedQTY As Integer = TN_Cloned.Qty
                             Dim TN_Cloned_Parent As N_TreeViewItem = TN
                             Dim TN_Cloned_Qty As Integer = TN_Cloned_Parent.Qty
 
@@ -1115,7 +1112,7 @@ Public Class NetSW
                 Else
                     '--------------------------------------------------------------------
                     'Path is already Present hence updating same Quantity of Same Node & its Children (Similar Node can be Present Parallel in Separate parts/assemblies OR multiple time inside same assembly)
-                    Dim TN_Slected As N_TreeViewItem = slTreeNodes(New Tuple(Of String, String)(TN.Path, TN_ConfigName))
+                    Dim TN_Selected As N_TreeViewItem = slTreeNodes(New Tuple(Of String, String)(TN.Path, TN_ConfigName))
 
                     Select Case UCase(TN.Extension)
 
@@ -1123,7 +1120,6 @@ Public Class NetSW
                             ' A repeat of the same key adds its rolled-up quantity to the clone
                             ' made on first sight. Example: a bolt at 2 x 4 = 8 under one parent
                             ' and 1 x 3 = 3 under another ends as 11.
-                            Dim TN_SelectedQTY As Integer = TN_Slected.Qty
                             Dim TN_Parent As N_TreeViewItem = TN
                             Dim TN_Child_Qty As Integer = TN_Parent.Qty
                             Dim TN_Parent_Parent As N_TreeViewItem
@@ -1143,7 +1139,7 @@ Public Class NetSW
                             '1. Update The Quantity of Found Node by Iterative Qty BY its Parent
                             '2. If Found Node is Added to List View due to Different Parent & Has Child then Child will also updated
                             '3. If Found Node is First time added to List View then Clone of quantity updated handled by first condition
-                            TN_Slected.Qty += TN_Child_Qty
+                            TN_Selected.Qty += TN_Child_Qty
 
                         Case ".SLDDRW"
 

@@ -70,16 +70,14 @@ Public Class SwConnection
             'if any SolidWorks is opened (perhaps hidden) the code continues
             'first we need to find the right SolidWorks instance (by parameter value), 
             'then deciding if this instance is usefull to work with (reusability)
-            Dim CombinedEvaluation As Boolean
             'iterating between the found SolidWorks instances
             Try
                 ' Each list item is cast to SldWorks. A cast or COM failure ends the list scan in
                 ' the empty Catch, and the search continues with the ROT.
                 For Each s As SldWorks In lstSldWorksInNV
-                    CombinedEvaluation = True
                     ' Select Case True runs the first Case whose condition is True. Each of the
                     ' four flag combinations selects exactly one branch.
-                    Select Case CombinedEvaluation
+                    Select Case True
                         'When regardless of version any empty session is search: first founded should be taken
                         Case VersionMustMatch = False And SldWorksMustBeEmpty = False
                             swApp = s
@@ -121,8 +119,7 @@ Public Class SwConnection
                 ' outer Catch reports ErrorOccured.
                 For Each de As DictionaryEntry In lSWObjects
                     Dim dew As SldWorks = CType(de.Value, SldWorks)
-                    CombinedEvaluation = True
-                    Select Case CombinedEvaluation
+                    Select Case True
                         'When regardless of version any empty session is search: first founded should be taken
                         Case VersionMustMatch = False And SldWorksMustBeEmpty = False
                             swApp = dew
@@ -174,7 +171,7 @@ Public Class SwConnection
     '/// <summary>
     '///   Returns on the base of Enum Result_SldWorksObject_e, the state of the method
     '/// </summary>
-    '/// <param name="lstSldWorlsInNV">A generic list containing SolidWorks.Interop.SldWorks 
+    '/// <param name="lstSldWorksInNV">A generic list containing SolidWorks.Interop.SldWorks 
     '///   references of the running SolidWorks instances in your NormalView.</param>
     '/// <param name="SldWorksVersion">Specifies the SolidWorks version which should be choosen. 
     '///   The value -1 means latest version.</param>
@@ -204,7 +201,7 @@ Public Class SwConnection
                 ' Keys are four-digit year strings, so their ordinal order matches numeric order
                 ' and the last index is the newest version. With no installed version the path
                 ' stays empty, and the result is RequestedVersionNotFound.
-                If SWVersions.Count > 0 Then SwStartPath = TryCast(SWVersions.GetByIndex((SWVersions.Count - 1)), String)
+                If SWVersions.Count > 0 Then SwStartPath = TryCast(SWVersions.GetByIndex(SWVersions.Count - 1), String)
                 'a specific version is requested
             Else
                 ' Only a four-digit year from 2010 to 2030 can match a key. Any other value, -1
@@ -319,7 +316,7 @@ Public Class SwConnection
     Public Sub KillInvisibleSolidWorksProcesses(Optional ByRef Errors As Exception = Nothing)
         Try
             'kill invisible SolidWorks processes
-            Dim lSW As List(Of Process) = New List(Of Process)(Process.GetProcesses().Where(Function(p) InStr(UCase(p.ProcessName), "SLDWORKS") <> 0).[Select](Function(p) p))
+            Dim lSW As List(Of Process) = New List(Of Process)(Process.GetProcesses().Where(Function(p) InStr(UCase(p.ProcessName), "SLDWORKS") <> 0))
             Dim lSWObjects As SortedList = GetRunningSolidWorksObjects()
             For Each de As DictionaryEntry In lSWObjects
                 Dim DicKey As String = CStr(de.Key)
@@ -446,7 +443,7 @@ Public Class SwConnection
                 SwSubKey.Close()
             End If
             rkSW.Close()
-            i = (i + 1)
+            i = i + 1
         Loop While i <= 20
         Return lSWExe
     End Function
