@@ -169,16 +169,15 @@ Public Class UserControlViewerPanel
                         If strExt = ".SLDASM" OrElse strExt = ".SLDDRW" Then
                             Dim lstRefs As New List(Of String)(frmNV.GetReferencesViewerPanel(Me))
                             If lstRefs.Count Then
-                                Dim AddedHashTable As New Hashtable
+                                Dim htNewStackItem As New Hashtable
 
-                                AddedHashTable.Add("Path", Path)
-                                AddedHashTable.Add("Name", System.IO.Path.GetFileNameWithoutExtension(System.IO.Path.GetFileName(Path)))
-                                AddedHashTable.Add("Items", lstRefs)
-                                AddedHashTable.Add("ScrollPosition", 0)
+                                htNewStackItem.Add("Path", Path)
+                                htNewStackItem.Add("Name", System.IO.Path.GetFileNameWithoutExtension(System.IO.Path.GetFileName(Path)))
+                                htNewStackItem.Add("Items", lstRefs)
+                                htNewStackItem.Add("ScrollPosition", 0)
                                 ' The ID is the stack count before the push, so it equals the
                                 ' item's position from the bottom: the first item gets 0.
-                                AddedHashTable.Add("ID", SearchStack.Count)
-                                Dim htNewStackItem As Hashtable = AddedHashTable
+                                htNewStackItem.Add("ID", SearchStack.Count)
                                 ' With IDs assigned this way, ID = Count - 1 means the active item
                                 ' is the top of the stack. Any other active item makes the new
                                 ' entry HierarchyNew instead of Hierarchy.
@@ -311,8 +310,7 @@ Public Class UserControlViewerPanel
                             ' case through UCase.
                             If UCase(System.IO.Path.GetExtension(strAsmPath)) = ".SLDPRT" Or UCase(System.IO.Path.GetExtension(strAsmPath)) = ".SLDASM" Then
                                 Dim frmDropSolidWorksFile As New frmDropSolidWorksFile
-                                Dim dlgLocation As Point = Cursor.Position
-                                frmDropSolidWorksFile.Location = dlgLocation
+                                frmDropSolidWorksFile.Location = Cursor.Position
                                 frmDropSolidWorksFile.lblFileToDrop.Text = strAsmPath
                                 frmDropSolidWorksFile.lblDestinationDirectory.Text = strAsmDirectoryName
 
@@ -322,7 +320,6 @@ Public Class UserControlViewerPanel
                                     ' is copied.
                                     Dim lstFileToOverWrite As New List(Of String)
                                     For Each lvi As NV_ListviewItem In frmDropSolidWorksFile.lsvFiles.Items
-                                        Dim strOriginalFilePath = lvi.Path
                                         Dim strTargetFilePath = String.Concat(strAsmDirectoryName, "\", System.IO.Path.GetFileName(lvi.Path))
                                         If My.Computer.FileSystem.FileExists(strTargetFilePath) Then
                                             lstFileToOverWrite.Add(strTargetFilePath)
@@ -421,7 +418,6 @@ Public Class UserControlViewerPanel
                                     For Each LVI In frmDropSolidWorksFile.lsvFiles.Items.Cast(Of NV_ListviewItem)().Where(Function(LVI2) LVI2.Extension = ".SLDPRT" Or LVI2.Extension = ".SLDASM")
                                         If My.Computer.FileSystem.FileExists(LVI.Path) Then
                                             Try
-                                                Dim strOriginalFilePath = LVI.Path
                                                 Dim strTargetFilePath = String.Concat(strAsmDirectoryName, "\", System.IO.Path.GetFileName(LVI.Path))
                                                 frmNV.OpenInSolidworksWithBackgroundWorker(New List(Of String) From {strTargetFilePath}, OpenInSolidWorks_e.Resolved, True)
                                             Catch ex As Exception
@@ -603,8 +599,7 @@ Public Class UserControlViewerPanel
             dtItems.Columns.Add("Path")
             dtItems.Columns.Add("QTY")
             dtItems.Columns.Add("ConfigName")
-            Dim drBatchItem As DataRow = Nothing
-            drBatchItem = dtItems.NewRow
+            Dim drBatchItem As DataRow = dtItems.NewRow
             drBatchItem("Path") = frmNV.ViewerPanelLastClicked.Path
             drBatchItem("QTY") = 1
             drBatchItem("ConfigName") = String.Empty
@@ -632,8 +627,7 @@ Public Class UserControlViewerPanel
             dtItems.Columns.Add("Path")
             dtItems.Columns.Add("QTY")
             dtItems.Columns.Add("ConfigName")
-            Dim drBatchItem As DataRow = Nothing
-            drBatchItem = dtItems.NewRow
+            Dim drBatchItem As DataRow = dtItems.NewRow
             drBatchItem("Path") = frmNV.ViewerPanelLastClicked.Path
             drBatchItem("QTY") = 1
             drBatchItem("ConfigName") = String.Empty
@@ -737,8 +731,7 @@ Public Class UserControlViewerPanel
             dtItems.Columns.Add("Path")
             dtItems.Columns.Add("QTY")
             dtItems.Columns.Add("ConfigName")
-            Dim drBatchItem As DataRow = Nothing
-            drBatchItem = dtItems.NewRow
+            Dim drBatchItem As DataRow = dtItems.NewRow
             drBatchItem("Path") = frmNV.ViewerPanelLastClicked.Path
             drBatchItem("QTY") = 1
             drBatchItem("ConfigName") = String.Empty
@@ -762,7 +755,6 @@ Public Class UserControlViewerPanel
                 frmNV.lblStatus.SetStatusText("The active document is not found", StatusLabel.Interval_e.Error)
                 Exit Sub
             End If
-            Dim strActiveFileDirectoryPath As String = strActiveFilePath
 
             Dim adddirectoryfrm As New frmDirectoryNotAdded
             Dim choice = adddirectoryfrm.ShowDialog
@@ -776,7 +768,6 @@ Public Class UserControlViewerPanel
                         ' allowAddDirectory is True after the call.
                         If allowAddDirectory = False Then Exit Sub
 
-                        Dim lstSearchResult As New List(Of String) From {strActiveFileDirectoryPath}
                         frmNV.LoadActivePage(False, Nothing, False)
                         frmNV.ReCreateViewerPanelOnCurrentPage()
                     Catch ex As Exception

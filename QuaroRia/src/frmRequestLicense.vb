@@ -1,5 +1,5 @@
 Public Class frmRequestLicense
-    Private Sub cmdTry_Click(sender As Object, e As EventArgs) Handles cmdNext.Click
+    Private Sub cmdNext_Click(sender As Object, e As EventArgs) Handles cmdNext.Click
         ' The caller receives Yes, not OK, when the user chooses Next.
         DialogResult = DialogResult.Yes
         Me.Close()
